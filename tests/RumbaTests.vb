@@ -12,11 +12,9 @@ Public Class RumbaTests
     ' Hands out the given values in turn for Next(maxValue), then 1, so a tick's steps and spots are known.
     Private Class ScriptedRandom
         Inherits Random
-        Private ReadOnly values As New Queue(Of Integer)
+        Private ReadOnly values As Queue(Of Integer)
         Public Sub New(ParamArray values As Integer())
-            For Each v In values
-                Me.values.Enqueue(v)
-            Next
+            Me.values = New Queue(Of Integer)(values)
         End Sub
         Public Overrides Function [Next](maxValue As Integer) As Integer
             Return If(values.Count > 0, values.Dequeue(), 1)
