@@ -101,6 +101,7 @@ Public Class rumba
             Case 9
                 g.FillEllipse(Brushes.Crimson, xlocate * 10 + 2, ylocate * 10 + 2, 20, 20)
         End Select
+        g.Dispose()
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         cunt += 1     'タイマーカウント（ゴミの出現制御に使う）
