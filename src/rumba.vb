@@ -6,7 +6,7 @@ Public Class rumba
     Dim xup, xdn, yup, ydn As Short           'ボタン格納用
     Dim colorcd As Short                      '色のNo
     Dim colorname As String                   '色の名前
-    Dim cunt As Short                         'タイマーのカウント
+    Dim count As Short                        'タイマーのカウント
     Dim xgomi, ygomi As Short                 'ゴミの座標
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' Clicks add up until the next tick, so two clicks move the next step two extra cells.
@@ -73,11 +73,11 @@ Public Class rumba
         oldxlocate = xlocate                  '最新座標を過去変数に移動
         oldylocate = ylocate
 
-        ' Dirt is drawn before the ball, so the ball covers it. Resetting cunt here makes dirt
+        ' Dirt is drawn before the ball, so the ball covers it. Resetting count here makes dirt
         ' appear every tenth tick.
-        If cunt >= 10 Then              'ゴミを出現させる
+        If count >= 10 Then             'ゴミを出現させる
             g.FillEllipse(Brushes.Black, xgomi * 10 + 2, ygomi * 10 + 2, 3, 3)
-            cunt = 0
+            count = 0
         End If
         Select Case colorcd                  'レンガの描画もろもろ
             Case 0
@@ -104,11 +104,11 @@ Public Class rumba
         g.Dispose()
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        cunt += 1     'タイマーカウント（ゴミの出現制御に使う）
+        count += 1    'タイマーカウント（ゴミの出現制御に使う）
         randset(0)    '色出し
         randset(1)    '座標出し
-        ' This must run before dispset, which resets cunt to 0.
-        If cunt >= 10 Then randset(2)    'ゴミの座標出し
+        ' This must run before dispset, which resets count to 0.
+        If count >= 10 Then randset(2)    'ゴミの座標出し
         dispset()      '描画
         ' Clearing here makes nudges last for one step only.
         clearset(1)

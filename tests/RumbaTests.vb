@@ -114,11 +114,11 @@ Public Class RumbaTests
         Script(Enumerable.Repeat(1, 27).Concat({1, 0, 0, 11, 10}).ToArray())
         For i = 1 To 9
             Tick()
-            Assert.Equal(i, Field("cunt"))
+            Assert.Equal(i, Field("count"))
         Next
         Assert.Equal(New Point(0, 0), New Point(Field("xgomi"), Field("ygomi")))
         Tick()
-        Assert.Equal(0, Field("cunt"))
+        Assert.Equal(0, Field("count"))
         Assert.Equal(New Point(11, 10), New Point(Field("xgomi"), Field("ygomi")))
         Assert.Equal(Color.Black.ToArgb(), PixelAt(113, 103))
         Click("→") : Click("↓") : Tick()   ' the ball covers the dirt
